@@ -34,8 +34,10 @@ Public Class WebSiteListViewItem
 
         SubItems.Clear()
         ' The subitems run name, port, physical path, virtual path, and the columns must follow
-        ' the same order.
-        SubItems.Add(WebSite.Name, lColor, BackColor, lfont)
+        ' the same order. The name is the item's own text, since Mono's Clear leaves one subitem.
+        Text = WebSite.Name
+        ForeColor = lColor
+        Font = lfont
         SubItems.Add(WebSite.Port, lColor, BackColor, lfont)
         SubItems.Add(WebSite.PhysicalPath, lColor, BackColor, lfont)
         SubItems.Add(WebSite.VirtualPath, lColor, BackColor, lfont)

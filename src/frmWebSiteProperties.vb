@@ -30,6 +30,13 @@ Public Class frmWebSiteProperties
         Close()
     End Sub
 
+    Private Sub frmWebSiteProperties_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' Under Mono the grid's inner view stays too wide after the form scales to its font,
+        ' hiding the editors' buttons, until the grid is resized once.
+        pgProperties.Width += 1
+        pgProperties.Width -= 1
+    End Sub
+
     Private Sub pgProperties_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles pgProperties.PropertyValueChanged
         ' The Port setter may also rename the site, and this redraws the grid so the new name
         ' shows.
