@@ -115,7 +115,13 @@ Public Class frmMain
 
     Private Sub mnuBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBrowse.Click
         For Each lWebSite As WebSite In SelectedWebSites()
-            Process.Start(String.Format("http://localhost:{0}{1}", lWebSite.Port, lWebSite.VirtualPath))
+            Dim lUrl As String = String.Format("http://localhost:{0}{1}", lWebSite.Port, lWebSite.VirtualPath)
+            ' Mono's shell execute fails for a URL, so there the desktop's opener is called by name.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", lUrl)
+            Else
+                Process.Start(lUrl)
+            End If
         Next
     End Sub
 
