@@ -43,11 +43,12 @@ Public Class WebSite
             If _enabled Then
                 ' _Enabled = True, i want it to be False
                 If Not Value Then
-                    ' If Stop fails, the error is shown and the site is still marked disabled.
+                    ' If Stop fails, the error is shown and the site stays marked enabled.
                     Try
                         Me.Stop()
                     Catch lEx As Exception
                         MessageBox.Show(lEx.ToString)
+                        Return
                     End Try
                 End If
             Else
@@ -61,10 +62,11 @@ Public Class WebSite
     End Property
 
     Public Sub New(ByVal iGuid As String, ByVal iEnabled As Boolean, ByVal iName As String, ByVal iPort As Integer, ByVal iVirtualPath As String, ByVal iPhysicalPath As String)
-        Me.New(iEnabled, iName, iPort, iVirtualPath, iPhysicalPath)
-        ' Assigned only after the chained constructor returns, so a start attempted there copies
-        ' the generated guid.
+        Me.New(False, iName, iPort, iVirtualPath, iPhysicalPath)
+        ' Started only once the guid is set, so a copy made by TryStart keeps the stored guid.
         _guid = iGuid
+        _enabled = iEnabled
+        If General.IsPathValid(PhysicalPath) AndAlso _enabled Then TryStart()
     End Sub
 
     Public Sub New(ByVal iEnabled As Boolean, ByVal iName As String, ByVal iPort As Integer, ByVal iVirtualPath As String, ByVal iPhysicalPath As String)

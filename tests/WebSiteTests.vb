@@ -19,8 +19,9 @@ Public Class WebSiteTests
         Dim lHolder As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, lPort)
         lHolder.Start()
         Try
-            Dim lWebSite As New WebSite(True, "site", lPort, "/", NewFolder())
+            Dim lWebSite As New WebSite("stored", True, "site", lPort, "/", NewFolder())
             Dim lMoved As WebSite = Sites.Single
+            Assert.Equal("stored", lMoved.Guid)
             Assert.NotEqual(lPort, lMoved.Port)
             Assert.Equal("home", Fetch(lMoved.Port, "/"))
         Finally
