@@ -93,8 +93,8 @@ Public Class WebSite
             My.Application.WebSiteCollection.Remove(Me)
             lWebSiteData.Port = PortHelper.RandomPortAvailable
             Dim lws As WebSite = lWebSiteData.CreateWebSite
-            lws.Enabled = True
             My.Application.WebSiteCollection.Add(lws)
+            lws.Enabled = True
             Dispose()
         End Try
     End Sub
