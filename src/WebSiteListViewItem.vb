@@ -18,7 +18,6 @@ Public Class WebSiteListViewItem
     End Sub
 
     Public Sub InitValues()
-        SubItems.Clear()
         Dim lColor As Color
         Dim lfont As Font
         ' Image 0 marks a running site and image 1 a stopped one.
