@@ -120,8 +120,6 @@ Public Class WebSite
     ' IDisposable
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         ' Only records the call; no resources are released here.
-        If Not Me.disposedValue Then
-        End If
         Me.disposedValue = True
     End Sub
 
