@@ -16,10 +16,8 @@ Public Class General
     ''' returned unchanged.
     ''' </summary>
     Public Shared Function MakeRelative(ByVal iPath As String) As String
-        Dim pathDrive As DriveInfo = New DriveInfo(iPath)
-        Dim pathRoot As String = pathDrive.RootDirectory.FullName
-        Dim appDrive As DriveInfo = New DriveInfo(System.Windows.Forms.Application.StartupPath)
-        Dim appRoot As String = appDrive.RootDirectory.FullName
+        Dim pathRoot As String = New DriveInfo(iPath).RootDirectory.FullName
+        Dim appRoot As String = New DriveInfo(System.Windows.Forms.Application.StartupPath).RootDirectory.FullName
         If pathRoot.CompareTo(appRoot) = 0 Then
             Return iPath.ToLower.Replace(pathRoot.ToLower, "[drive]:\")
         End If
